@@ -21,8 +21,10 @@ Module Program
         Loop
         Console.WriteLine()
 
+        Dim oFirst = oList.Head
         oList.Clean()
-        Console.WriteLine("After Clean: head item released: " & (oList.Head.DataItem Is Nothing) &
-                          ", head's next link released: " & (oList.Head.NextNode Is Nothing))
+        Console.WriteLine("After Clean: first item released: " & (oFirst.DataItem Is Nothing) &
+                          ", first node's next link released: " & (oFirst.NextNode Is Nothing) &
+                          ", Size: " & oList.Size & ", list empty: " & (oList.Head Is Nothing))
     End Sub
 End Module

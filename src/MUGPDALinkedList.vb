@@ -90,6 +90,10 @@ FatalError:
             oCurrentNode = oNextNode
         Loop
 
+        ' The cleaned nodes are no longer the list, so the next AddNode starts a new head.
+        m_oHeadNode = Nothing
+        m_oTailNode = Nothing
+        m_lListSize = 0
         Exit Sub
 
 FatalError:

@@ -49,19 +49,23 @@ Public Class LinkedListTests
     End Sub
 
     <Fact>
-    Public Sub CleanReleasesItemsAndForwardLinksAndKeepsTheRest()
+    Public Sub CleanReleasesItemsAndForwardLinksAndEmptiesTheList()
         Dim oList = Filled("a", "b", "c")
-        Dim oSecond = oList.Head.NextNode, oThird = oSecond.NextNode
+        Dim oFirst = oList.Head, oSecond = oFirst.NextNode, oThird = oSecond.NextNode
         oList.Clean()
-        For Each oNode In {oList.Head, oSecond, oThird}
+        For Each oNode In {oFirst, oSecond, oThird}
             Assert.Null(oNode.DataItem)
             Assert.Null(oNode.NextNode)
         Next
         Assert.Same(oSecond, oThird.PrevNode)
-        ' The tail is kept, so the next node is linked after it.
+        Assert.Null(oList.Head)
+        Assert.Equal(0L, oList.Size)
+        ' The next node starts a new list instead of hanging off the old tail.
         oList.AddNode("d")
-        Assert.Equal(4L, oList.Size)
-        Assert.Equal(Of Object)("d", oThird.NextNode.DataItem)
+        Assert.Equal(1L, oList.Size)
+        Assert.Equal(Of Object)("d", oList.Head.DataItem)
+        Assert.Null(oList.Head.PrevNode)
+        Assert.Null(oThird.NextNode)
     End Sub
 
     <Fact>
