@@ -68,7 +68,6 @@ FatalError:
     'removes all references to the nodes data items in the link list
     Public Sub Clean()
 
-        Dim oData As Object
         Dim oCurrentNode As clsNode
         Dim oNextNode As clsNode
 
@@ -81,12 +80,8 @@ FatalError:
             ' Read the forward link before clearing it, or the walk would stop after the first
             ' node.
             oNextNode = oCurrentNode.NextNode
-            oData = oCurrentNode.DataItem
-            oData = Nothing
             oCurrentNode.DataItem = Nothing
             oCurrentNode.NextNode = Nothing
-            oCurrentNode = Nothing
-
             oCurrentNode = oNextNode
         Loop
 
