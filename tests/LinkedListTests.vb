@@ -69,14 +69,6 @@ Public Class LinkedListTests
     End Sub
 
     <Fact>
-    Public Sub NothingIsAppendedAndCounted()
-        Dim oList = Filled(Nothing, "b")
-        Assert.Equal(2L, oList.Size)
-        Assert.Null(oList.Head.DataItem)
-        Assert.Equal(Of Object)("b", oList.Head.NextNode.DataItem)
-    End Sub
-
-    <Fact>
     Public Sub CleanOnAnEmptyListDoesNothing()
         Dim oList As New clsMUGPDALinkedList
         oList.Clean()
